@@ -211,7 +211,7 @@ Public Class WIActions
             state.request = request
             Dim result = request.BeginGetResponse(AddressOf AsyncCallback, state)
 
-            ThreadPool.RegisterWaitForSingleObject(result.AsyncWaitHandle, AddressOf TimeoutCallback, state, TIMEOUT, True)
+            ThreadPool.RegisterWaitForSingleObject(result.AsyncWaitHandle, New WaitOrTimerCallback(AddressOf TimeoutCallback), state, TIMEOUT, True)
 
             While state.response Is Nothing And Not state.wasAborted
                 Thread.Sleep(10)
@@ -263,7 +263,7 @@ Public Class WIActions
             requeststream.Write(byteArray, 0, byteArray.Length)
             requeststream.Close()
             Dim result = request.BeginGetResponse(AddressOf AsyncCallback, state)
-            ThreadPool.RegisterWaitForSingleObject(result.AsyncWaitHandle, AddressOf TimeoutCallback, state, TIMEOUT, True)
+            ThreadPool.RegisterWaitForSingleObject(result.AsyncWaitHandle, New WaitOrTimerCallback(AddressOf TimeoutCallback), state, TIMEOUT, True)
 
             While state.response Is Nothing And Not state.wasAborted
                 Thread.Sleep(10)

@@ -10,6 +10,9 @@ Public Class main
 
   Private Sub main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     Me.Text = "CRM Webservice Interactiv Tutorial"
+    WIActions = New WIActions()
+    version = My.Application.Info.Version.ToString()
+    versionDate = IO.File.GetLastWriteTime(GetType(main).Assembly.Location)
 
     ' Index 0 is GET from the designer's item list.
     httpRequestMethod.SelectedIndex = 0

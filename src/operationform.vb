@@ -22,7 +22,7 @@ Public Class operationform
         paramChanged()
     End Sub
 
-    Public Sub addToPanel(name As String, value As String, editable As Boolean, Optional options As List(Of String) = Nothing)
+    Public Sub addToPanel(name As String, value As String, Optional editable As Boolean = False, Optional options As List(Of String) = Nothing)
         Dim newLabel As New Label
         newLabel.Text = name + ":"
         newLabel.Name = "nameLabel_" + name
