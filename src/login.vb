@@ -47,6 +47,8 @@ Public Class login
             loggedin = Me.WIActions.performLogin(serverURL, username, accessKey)
 
             If loggedin Then
+                ' Mono closes no disabled form.
+                Me.Enabled = True
                 Me.Close()
             End If
 

@@ -106,4 +106,26 @@ Public Module Ui
     Public Function Log() As String
         Return BrariTro.My.Forms.main.logTextbox.Text
     End Function
+
+    ''' <summary>The colour of the last place in the log where this text stands.</summary>
+    Public Function LogColor(text As String) As Color
+        Dim box = BrariTro.My.Forms.main.logTextbox
+        Dim at = box.Text.LastIndexOf(text)
+        If at < 0 Then Throw New Exception("Not in the log: " & text)
+        box.Select(at, text.Length)
+        Return box.SelectionColor
+    End Function
+
+    ''' <summary>Logs in through the Login dialog, as a user does.</summary>
+    Public Function Login(Optional key As String = CrmStub.UserAccessKey, Optional url As String = Nothing, Optional save As Boolean = False) As BrariTro.login
+        BrariTro.My.Forms.main.loginButton.PerformClick()
+        Dim dialog = BrariTro.My.Forms.login
+        dialog.loginServerURL.Text = If(url, Server)
+        dialog.loginUsername.Text = CrmStub.UserName
+        dialog.loginAccessKey.Text = key
+        dialog.saveLoginDataCheckbox.Checked = save
+        dialog.loginSubmitButton.PerformClick()
+        Application.DoEvents()
+        Return dialog
+    End Function
 End Module
