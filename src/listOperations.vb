@@ -62,6 +62,8 @@ Public Class listOperations
             listtypesProccess()
         ElseIf choosenOperation = "retrieve" Then
             retrieveProccess()
+        ElseIf choosenOperation = "delete" Then
+            deleteProccess()
         ElseIf choosenOperation = "sync" Then
             syncProccess()
         ElseIf choosenOperation = "query" Then
@@ -81,9 +83,7 @@ Public Class listOperations
             g = False
         End If
 
-        ' The list window closes unless the operation is one of the three with no example. An
-        ' operation in opList with no branch above also closes the window, without showing any
-        ' form.
+        ' The list window closes unless the operation is one of the three with no example.
         If g Then
             Me.Close()
         End If
@@ -158,6 +158,19 @@ Public Class listOperations
         Dim f As New operationForm()
         f.operation = "retrieve"
         f.infotextLabel.Text = "Retrieve a existing entry from the server."
+
+        'add parameters
+        f.addToPanel("sessionName", main.WIActions.sessionName)
+        f.addToPanel("id", "", True)
+
+        f.ShowDialog()
+    End Sub
+
+    ' delete function
+    Private Sub deleteProccess()
+        Dim f As New operationForm()
+        f.operation = "delete"
+        f.infotextLabel.Text = "Delete an existing entry from the server."
 
         'add parameters
         f.addToPanel("sessionName", main.WIActions.sessionName)

@@ -1,6 +1,8 @@
 Imports System.Collections.Concurrent
 Imports System.Threading
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs every test on one UI thread, where the program's default form instances live, with the
 ''' CRM webservice stand-in serving on this machine, and answers the forms that a job opens.
@@ -77,6 +79,7 @@ Public Module Ui
         Dim f = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(o) o.Visible AndAlso Not handled.Contains(o))
         If f Is Nothing Then Exit Sub
         handled.Add(f)
+        AddHandler f.VisibleChanged, Sub() If Not f.Visible Then handled.Remove(f)
         Dim handler = answers.Dequeue()
         f.BeginInvoke(Sub()
                           Try
@@ -113,7 +116,8 @@ Public Module Ui
         Dim at = box.Text.LastIndexOf(text)
         If at < 0 Then Throw New Exception("Not in the log: " & text)
         box.Select(at, text.Length)
-        Return box.SelectionColor
+        LogColor = box.SelectionColor
+        box.Select(box.TextLength, 0)
     End Function
 
     ''' <summary>Logs in through the Login dialog, as a user does.</summary>
@@ -128,4 +132,10 @@ Public Module Ui
         Application.DoEvents()
         Return dialog
     End Function
+
+    ''' <summary>Types text into a box as a user does: the box's KeyUp follows, with this key.</summary>
+    Public Sub Type(box As TextBox, text As String, Optional key As Keys = Keys.End)
+        box.Text = text
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New KeyEventArgs(key)})
+    End Sub
 End Module
