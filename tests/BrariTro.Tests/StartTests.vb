@@ -14,6 +14,7 @@ Public Class StartTests
                                                Dim exe = GetType(BrariTro.main).Assembly
                                                Assert.Equal("CRM Webservice Interactiv Tutorial " & exe.GetName().Version.ToString(), about.programmNameLabel.Text)
                                                Assert.Equal("Version from " & IO.File.GetLastWriteTime(exe.Location).ToString("dd.MM.yyyy"), about.versionDate.Text)
+                                               Assert.Contains("webservice.php", about.Label1.Text)
                                                Ui.Click(about, "OK")
                                            End Sub)
                                  shown.showAboutButton.PerformClick()

@@ -129,7 +129,6 @@ Public Module Ui
         dialog.loginAccessKey.Text = key
         dialog.saveLoginDataCheckbox.Checked = save
         dialog.loginSubmitButton.PerformClick()
-        Application.DoEvents()
         Return dialog
     End Function
 
