@@ -13,10 +13,13 @@ Public Class WIActions
     Public serverUrl As String = ""
     Public sessionName As String = ""
     Public username As String = ""
+    ' The main window of the thread that creates this object. The request callbacks run on pool
+    ' threads, whose own default main would be a hidden second window, so they log through this one.
+    Private ReadOnly mainForm As main = main
 
     Public Sub New()
         Try
-            'Das Zertifikat des Servers anerkennen:
+            'Das Zertifikat des Servers prüfen:
             System.Net.ServicePointManager.ServerCertificateValidationCallback = AddressOf acceptCert
             'Expect-100 löschen, damit nur ein Request gesendet wird.
             System.Net.ServicePointManager.Expect100Continue = False
@@ -43,14 +46,16 @@ Public Class WIActions
             state.response = response
 
         Catch ex As WebException
-            state.Abort()
-
+            ' Logged before the abort ends the wait loop, so the reason stands before "No Response".
             If ex.Status = WebExceptionStatus.RequestCanceled Then
             Else
-                main.toLog(ex.Message, "critical", True, True)
+                mainForm.Invoke(Sub() mainForm.toLog(ex.Message, "critical", True, True))
             End If
+
+            state.Abort()
         Catch ex As Exception
-            main.toLog(ex.Message, "critical", True, True)
+            mainForm.Invoke(Sub() mainForm.toLog(ex.Message, "critical", True, True))
+            state.Abort()
         End Try
 
     End Sub
@@ -105,6 +110,10 @@ Public Class WIActions
         If url.StartsWith("http://") = False And url.StartsWith("https://") = False Then
             url = "http://" & url
         End If
+        ' The script name is appended to serverUrl, so a folder needs its closing slash.
+        If Not url.EndsWith("/") Then
+            url = url & "/"
+        End If
         Dim uri As Uri = New Uri(url)
         serverUrl = uri.AbsoluteUri
         Dim tempstr As String
@@ -123,7 +132,7 @@ Public Class WIActions
             'In der Antwort steht der Zugangstoken drin fest. 
             'Die getchallenge-Methode erwartet als weiteren Parameter den Loginnamen (username) des Benutzers. 
 
-            serverresponse = http_get(uri.AbsoluteUri & "webservice.php?operation=getchallenge&username=" & username)
+            serverresponse = http_get(uri.AbsoluteUri & "webservice.php?operation=getchallenge&username=" & System.Uri.EscapeDataString(username))
 
             If Not serverresponse = Nothing Then
 
@@ -158,7 +167,7 @@ Public Class WIActions
                 'Outgoing Login-Request
                 '-------------------------------------------------
 
-                serverresponse = http_post(uri.AbsoluteUri & "webservice.php", "operation=login&username=" & username & "&accessKey=" & accessKey)
+                serverresponse = http_post(uri.AbsoluteUri & "webservice.php", "operation=login&username=" & System.Uri.EscapeDataString(username) & "&accessKey=" & accessKey)
 
                 '-------------------------------------------------
                 'Incoming Login-Response
@@ -284,7 +293,7 @@ Public Class WIActions
             Return responsestr
 
         Catch ex As Exception
-
+            main.toLog(ex.Message, "critical", True, True)
             Return Nothing
         End Try
 
@@ -317,8 +326,8 @@ Public Class WIActions
     End Function
 
     Private Function acceptCert(ByVal sender As Object, ByVal cert As X509Certificate, ByVal chain As X509Chain, ByVal errors As SslPolicyErrors) As Boolean
-        'Hiermit wird das selbstsignierte Zertifikt akzeptiert!
-        Return True
+        'Nur ein gültiges Zertifikat wird akzeptiert.
+        Return errors = SslPolicyErrors.None
     End Function
 
 End Class

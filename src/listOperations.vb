@@ -214,10 +214,10 @@ Public Class listOperations
             f.addToPanel("elementType", "", True, retArray)
 
             Dim temp1 As DateTime
-            temp1 = CDate(DateTime.Now)
+            temp1 = CDate(DateTime.UtcNow)
             Dim new1 As New DateTime(1970, 1, 1, 0, 0, 0, 0)
-            ' modifiedTime is the number of whole seconds since 1 Jan 1970 on the local clock,
-            ' rounded up. For example, 100.2 seconds gives "101".
+            ' modifiedTime is the number of whole seconds since 1 Jan 1970 UTC, rounded up. For
+            ' example, 100.2 seconds gives "101".
             f.addToPanel("modifiedTime", CStr(Math.Ceiling((temp1 - new1).TotalSeconds)), True)
 
             f.ShowDialog()

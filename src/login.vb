@@ -9,7 +9,13 @@ Public Class login
         If My.Settings.loginServerurl.Length > 0 Then
             loginServerURL.Text = My.Settings.loginServerurl
             loginUsername.Text = My.Settings.loginUsername
-            loginAccessKey.Text = My.Settings.loginPassword
+            ' The key is kept encrypted for this user; one saved in plain text by an earlier
+            ' version is shown as it is and encrypted at the next submit.
+            Try
+                loginAccessKey.Text = Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(My.Settings.loginPassword), Nothing, DataProtectionScope.CurrentUser))
+            Catch ex As Exception
+                loginAccessKey.Text = My.Settings.loginPassword
+            End Try
 
             saveLoginDataCheckbox.Checked = True
         End If
@@ -35,7 +41,7 @@ Public Class login
             If saveLoginDataCheckbox.Checked = True Then
                 My.Settings.loginServerurl = serverURL
                 My.Settings.loginUsername = username
-                My.Settings.loginPassword = accessKey
+                My.Settings.loginPassword = Convert.ToBase64String(ProtectedData.Protect(Encoding.UTF8.GetBytes(accessKey), Nothing, DataProtectionScope.CurrentUser))
             Else
                 My.Settings.loginServerurl = ""
                 My.Settings.loginUsername = ""

@@ -129,7 +129,7 @@ Public Class main
     ' the warning.
     If sql.EndsWith(";") Then
 
-      commandBox.Text = WIActions.serverUrl + "webservice.php?operation=query&query=" + sql + "&sessionName=" + sessionNameTextbox.Text
+      commandBox.Text = WIActions.serverUrl + "webservice.php?operation=query&query=" + Uri.EscapeDataString(sql) + "&sessionName=" + sessionNameTextbox.Text
       ' This goes through runHandle with plain EventArgs, so the Enter check is skipped.
       commandRunButton.PerformClick()
 

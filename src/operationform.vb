@@ -75,9 +75,9 @@ Public Class operationform
                 Dim paramName As String = child.Name.Substring(11)
                 Dim paramValue As String = child.Text
 
-                ' For example, fields limit=10 and type=x give "&limit=10&type=x", appended after
-                ' the operation.
-                updatedParam = updatedParam + "&" + paramName + "=" + paramValue
+                ' Each value is URL-encoded. For example, fields limit=10 and type=x give
+                ' "&limit=10&type=x", appended after the operation.
+                updatedParam = updatedParam + "&" + paramName + "=" + Uri.EscapeDataString(paramValue)
             End If
         Next
 

@@ -3,14 +3,14 @@ Public Class LoginTests
     <Fact>
     Public Sub LoginPutsTheSessionIntoMainAndClosesTheDialog()
         Ui.Run(Sub()
-                   Dim dialog = Ui.Login(url:=Ui.Server.Substring("http://".Length))
+                   Dim dialog = Ui.Login(url:=Ui.Server.Substring("http://".Length) & "crm")
                    Dim main = BrariTro.My.Forms.main
                    Assert.True(dialog.IsDisposed)
                    Assert.Equal(main.sessionNameTextbox.Text, main.WIActions.sessionName)
                    Assert.Contains("""sessionName"":""" & main.WIActions.sessionName & """", Ui.Log())
-                   Assert.Contains(Ui.Server & "webservice.php?operation=getchallenge&username=admin", Ui.Log())
+                   Assert.Contains(Ui.Server & "crm/webservice.php?operation=getchallenge&username=admin", Ui.Log())
                    Assert.Contains("accessKey => MD5 ( TOKEN + USERACCESSKEY )", Ui.Log())
-                   Assert.Equal(Ui.Server, main.WIActions.serverUrl)
+                   Assert.Equal(Ui.Server & "crm/", main.WIActions.serverUrl)
                End Sub)
     End Sub
 
@@ -35,6 +35,7 @@ Public Class LoginTests
                              End Sub)
                    BrariTro.My.Application.Run(New String() {})
                    BrariTro.My.Settings.Reload()
+                   Assert.DoesNotContain(CrmStub.UserAccessKey, BrariTro.My.Settings.loginPassword)
                    BrariTro.My.Forms.main.Show()
 
                    Dim dialog = Ui.Login(save:=False)

@@ -32,6 +32,9 @@ Public Class MainWindowTests
                    Ui.Prompt("SELECT firstname FROM Contacts WHERE lastname = 'Berg';")
                    main.buildQueryButton.PerformClick()
                    Assert.Contains("""result"":[{""firstname"":""Anna""},{""firstname"":""David""}]", Ui.Log())
+                   Ui.Prompt("SELECT accountname FROM Accounts WHERE phone = '+49 30 1234';")
+                   main.buildQueryButton.PerformClick()
+                   Assert.Contains("""result"":[{""accountname"":""Nordwind GmbH""}]", Ui.Log())
 
                    Dim before = Ui.Log()
                    Ui.Prompt("SELECT * FROM Contacts")
@@ -55,6 +58,8 @@ Public Class MainWindowTests
                    Ui.Type(main.commandBox, Ui.Server & "webservice.php?operation=retrieve&id=11x2&sessionName=" & session, Keys.Return)
                    Assert.Contains("GET " & Ui.Server & "webservice.php?operation=retrieve&id=11x2", Ui.Log())
                    Assert.Contains("Sonnenhof AG", Ui.Log())
+                   Ui.Type(main.commandBox, Ui.Server & "index.php", Keys.Return)
+                   Assert.Equal(Color.Red, Ui.LogColor("(404) Not Found"))
 
                    main.httpRequestMethod.SelectedItem = "POST"
                    main.commandBox.Text = Ui.Server & "webservice.php"

@@ -60,9 +60,10 @@ Public Class OperationsTests
         Ui.Run(Sub()
                    Ui.Login()
                    Assert.Matches("operation=getchallenge&username=admin[\s\S]*""token"":""\w+""", Logged(Sub() Confirm("getchallenge")))
+                   Assert.Contains("Unknown user: Berg & Co", Logged(Sub() Confirm("getchallenge", Sub(f) SetValue(f, "username", "Berg & Co"))))
                    Assert.Contains("""types"":[""Accounts"",""Contacts""]", Logged(Sub() Confirm("listtypes")))
                    Dim query = Logged(Sub() Confirm("query"))
-                   Assert.Contains("operation=query&sessionName=" & BrariTro.My.Forms.main.WIActions.sessionName & "&query=select * from Contacts;", query)
+                   Assert.Contains("operation=query&sessionName=" & BrariTro.My.Forms.main.WIActions.sessionName & "&query=" & Uri.EscapeDataString("select * from Contacts;"), query)
                    Assert.Contains("""lastname"":""Vogt""", query)
                End Sub)
     End Sub
@@ -116,10 +117,16 @@ Public Class OperationsTests
     Public Sub SyncReturnsTheRecordsChangedAfterModifiedTime()
         Ui.Run(Sub()
                    Ui.Login()
+                   ' The default modifiedTime counts in UTC, whatever the machine's time zone.
+                   Dim zone = Environment.GetEnvironmentVariable("TZ")
+                   Environment.SetEnvironmentVariable("TZ", "Europe/Berlin")
+                   TimeZoneInfo.ClearCachedData()
                    Dim synced = Logged(Sub() Confirm("sync", Sub(f)
                                                                   DirectCast(f.paramPanel.Controls("valueField_elementType"), ComboBox).SelectedItem = "Contacts"
                                                                   SetValue(f, "modifiedTime", CStr(CLng(f.paramPanel.Controls("valueField_modifiedTime").Text) - 2 * 86400 - 600))
                                                               End Sub))
+                   Environment.SetEnvironmentVariable("TZ", zone)
+                   TimeZoneInfo.ClearCachedData()
                    Assert.Contains("operation=sync&sessionName=", synced)
                    Assert.Contains("""firstname"":""Ben""", synced)
                    Assert.DoesNotContain("""firstname"":""Clara""", synced)

@@ -8,6 +8,7 @@ Public Class StartTests
                                  Dim shown = DirectCast(f, BrariTro.main)
                                  Assert.Same(BrariTro.My.Forms.main, shown)
                                  Assert.NotNull(shown.WIActions)
+                                 Assert.False(Net.ServicePointManager.ServerCertificateValidationCallback(Nothing, Nothing, Nothing, Net.Security.SslPolicyErrors.RemoteCertificateChainErrors))
                                  Assert.Equal("GET", shown.httpRequestMethod.SelectedItem)
                                  Ui.Answer(Sub(a)
                                                Dim about = DirectCast(a, BrariTro.about)
