@@ -32,9 +32,9 @@ Public Class MainWindowTests
                    Ui.Prompt("SELECT firstname FROM Contacts WHERE lastname = 'Berg';")
                    main.buildQueryButton.PerformClick()
                    Assert.Contains("""result"":[{""firstname"":""Anna""},{""firstname"":""David""}]", Ui.Log())
-                   Ui.Prompt("SELECT accountname FROM Accounts WHERE phone = '+49 30 1234';")
+                   Ui.Prompt("SELECT accountname FROM Accounts WHERE phone = '+49 89 5678';")
                    main.buildQueryButton.PerformClick()
-                   Assert.Contains("""result"":[{""accountname"":""Nordwind GmbH""}]", Ui.Log())
+                   Assert.Contains("""result"":[{""accountname"":""Sonnenhof AG""}]", Ui.Log())
 
                    Dim before = Ui.Log()
                    Ui.Prompt("SELECT * FROM Contacts")
