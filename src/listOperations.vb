@@ -5,7 +5,7 @@ Public Class listOperations
     Dim opList As List(Of String) = New List(Of String)({"getchallenge", "login", "listtypes", "describe", "create", "retrieve", "update", "delete", "query", "sync", "logout", "extendsession"})
     ''' <summary>
     ''' Operations listed here get a red button. They must match the branches in operationClick that
-    ''' show a message and set g to False, so the list stays open for them.
+    ''' show a message and set closeList to False, so the list stays open for them.
     ''' </summary>
     Dim notWorkingList As List(Of String) = New List(Of String)({"update", "extendsession", "create"})
 
@@ -50,7 +50,7 @@ Public Class listOperations
     Private Sub operationClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim b As Button = DirectCast(sender, Button)
 
-        Dim g As Boolean = True
+        Dim closeList As Boolean = True
         ' The first 7 characters are the "opItem_" prefix added when the button was named, so the
         ' rest is the operation name. The prefix and this offset must change together.
         Dim choosenOperation As String = b.Name.Substring(7)
@@ -74,17 +74,17 @@ Public Class listOperations
             loginProccess()
         ElseIf choosenOperation = "create" Then
             MsgBox("Example for ""create"" is not available! " & vbNewLine & "This program version does not support this operation")
-            g = False
+            closeList = False
         ElseIf choosenOperation = "update" Then
             MsgBox("Example for ""update"" is not available! " & vbNewLine & "This operation requires a retrieved or newly created object")
-            g = False
+            closeList = False
         ElseIf choosenOperation = "extendsession" Then
             MsgBox("Example for ""extendsession"" is not available! " & vbNewLine & "This operation requires cookies with a web client.")
-            g = False
+            closeList = False
         End If
 
         ' The list window closes unless the operation is one of the three with no example.
-        If g Then
+        If closeList Then
             Me.Close()
         End If
     End Sub
