@@ -213,12 +213,10 @@ Public Class listOperations
             f.addToPanel("sessionName", main.WIActions.sessionName)
             f.addToPanel("elementType", "", True, retArray)
 
-            Dim temp1 As DateTime
-            temp1 = CDate(DateTime.UtcNow)
-            Dim new1 As New DateTime(1970, 1, 1, 0, 0, 0, 0)
+            Dim unixEpoch As New DateTime(1970, 1, 1, 0, 0, 0, 0)
             ' modifiedTime is the number of whole seconds since 1 Jan 1970 UTC, rounded up. For
             ' example, 100.2 seconds gives "101".
-            f.addToPanel("modifiedTime", CStr(Math.Ceiling((temp1 - new1).TotalSeconds)), True)
+            f.addToPanel("modifiedTime", CStr(Math.Ceiling((DateTime.UtcNow - unixEpoch).TotalSeconds)), True)
 
             f.ShowDialog()
         Catch ex As Exception
