@@ -91,7 +91,7 @@ Public Class listOperations
 
     ' get challenge function
     Private Sub getchallengeProccess()
-        Dim f As New operationForm()
+        Dim f As New operationform()
         f.operation = "getchallenge"
         f.infotextLabel.Text = "Get a challenge token from the server."
 
@@ -127,7 +127,7 @@ Public Class listOperations
                 retArray.Add(item.InnerXml)
             Next
 
-            Dim f As New operationForm()
+            Dim f As New operationform()
             f.operation = "describe"
             f.infotextLabel.Text = "Get the type information about a given CRM object."
 
@@ -143,7 +143,7 @@ Public Class listOperations
 
     ' listtypes function 
     Private Sub listtypesProccess()
-        Dim f As New operationForm()
+        Dim f As New operationform()
         f.operation = "listtypes"
         f.infotextLabel.Text = "List the names of all the CRM objects available through the api."
 
@@ -155,7 +155,7 @@ Public Class listOperations
 
     ' retrieve function
     Private Sub retrieveProccess()
-        Dim f As New operationForm()
+        Dim f As New operationform()
         f.operation = "retrieve"
         f.infotextLabel.Text = "Retrieve a existing entry from the server."
 
@@ -168,7 +168,7 @@ Public Class listOperations
 
     ' delete function
     Private Sub deleteProccess()
-        Dim f As New operationForm()
+        Dim f As New operationform()
         f.operation = "delete"
         f.infotextLabel.Text = "Delete an existing entry from the server."
 
@@ -205,7 +205,7 @@ Public Class listOperations
                 retArray.Add(item.InnerXml)
             Next
 
-            Dim f As New operationForm()
+            Dim f As New operationform()
             f.operation = "sync"
             f.infotextLabel.Text = "Sync will return a SyncResult object containing details of changes after modifiedTime."
 
@@ -226,7 +226,7 @@ Public Class listOperations
 
     'query function
     Private Sub queryProccess()
-        Dim f As New operationForm()
+        Dim f As New operationform()
         f.operation = "query"
         f.infotextLabel.Text = "CRM provides a simple query language, quite similar to select queries in sql, for fetching data."
 
@@ -239,7 +239,7 @@ Public Class listOperations
 
     ' logout function
     Private Sub logoutProccess()
-        Dim f As New operationForm()
+        Dim f As New operationform()
         f.operation = "logout"
         f.infotextLabel.Text = "Logout from the webservices session, this leaves the webservice session invalid for furthur use."
 
@@ -267,7 +267,7 @@ Public Class listOperations
             End If
         End If
 
-        Dim f As New operationForm()
+        Dim f As New operationform()
         f.operation = "login"
         ' Login is the only operation here that sets postRequest.
         f.postRequest = True
