@@ -134,7 +134,7 @@ Public Class main
       commandRunButton.PerformClick()
 
     ElseIf sql.Length > 0 Then
-      MsgBox("Your query must end with an semicolon!", 16)
+      MsgBox("Your query must end with an semicolon!", MsgBoxStyle.Critical)
     End If
 
   End Sub
