@@ -178,7 +178,7 @@ Public Module CrmStub
         Return record
     End Function
 
-    Private Function Md5Hex(text As String) As String
+    Public Function Md5Hex(text As String) As String
         Return String.Concat(MD5.Create().ComputeHash(Encoding.ASCII.GetBytes(text)).Select(Function(b) b.ToString("x2")))
     End Function
 

@@ -1,5 +1,3 @@
-Imports System.Security.Cryptography
-Imports System.Text
 Imports System.Text.RegularExpressions
 
 Public Class OperationsTests
@@ -27,10 +25,6 @@ Public Class OperationsTests
 
     Private Shared Function LastToken() As String
         Return Regex.Match(Ui.Log(), """token"":""(\w+)""", RegexOptions.RightToLeft).Groups(1).Value
-    End Function
-
-    Private Shared Function Md5Hex(text As String) As String
-        Return String.Concat(MD5.Create().ComputeHash(Encoding.ASCII.GetBytes(text)).Select(Function(b) b.ToString("x2")))
     End Function
 
     <Fact>
@@ -73,7 +67,7 @@ Public Class OperationsTests
         Ui.Run(Sub()
                    Ui.Login()
                    Confirm("getchallenge")
-                   Dim accessKey = Md5Hex(LastToken() & CrmStub.UserAccessKey)
+                   Dim accessKey = CrmStub.Md5Hex(LastToken() & CrmStub.UserAccessKey)
                    Ui.Answer(Sub(list) Ui.Click(list, "login"))
                    Ui.Prompt(LastToken())
                    Ui.Prompt(CrmStub.UserAccessKey)
@@ -155,7 +149,7 @@ Public Class OperationsTests
                    Assert.Contains("anna.berg@example.com", Logged(Sub() Confirm("retrieve", Sub(f) Ui.Type(f.urlTextbox, Ui.Server & "webservice.php?operation=retrieve&id=12x1&sessionName=" & session))))
 
                    Confirm("getchallenge")
-                   Dim accessKey = Md5Hex(LastToken() & CrmStub.UserAccessKey)
+                   Dim accessKey = CrmStub.Md5Hex(LastToken() & CrmStub.UserAccessKey)
                    Ui.Answer(Sub(list) Ui.Click(list, "login"))
                    Ui.Prompt(Nothing)
                    Ui.Answer(Sub(f)
